@@ -23,7 +23,7 @@ Public Class frmChannelEditor
         dStep.Add("002.00", "2kHz")
         dStep.Add("005.00", "5kHz")
         dStep.Add("006.25", "6.25kHz")
-        dStep.Add("007.50", "7.50kHz")
+        dStep.Add("007.50", "7.5kHz")
         dStep.Add("008.33", "8.33kHz")
         dStep.Add("009.00", "9kHz")
         dStep.Add("010.00", "10kHz")
@@ -95,8 +95,9 @@ Public Class frmChannelEditor
             dgvcbxCtrlIFMODE.Value = DecodeMode(swMode)
             Dim strControl As String
             Dim dgvcbxCtrl As DataGridViewComboBoxCell = Grid("colIFBand", i)
-            ' IFBandWidth is a list position. Items(speed) throws if it is past the end of the
-            ' items.
+            ' IFBandWidth is a position in the mode's list of widths, read from the DataSource the
+            ' cell was given (Mono keeps the column's items in Items). It throws if it is past the
+            ' end of the list.
             speed = Convert.ToInt32(App.Channels(i).IFBandWidth)
             strControl = Grid.Item(5, i).Value
             If strControl = "FM" Or strControl = "DMR" Or strControl = "Aut1" Or strControl = "A-Auto" Or strControl = "DSTAR" Or strControl = "YAESU" Or strControl = "T-TC" Or strControl = "D-CR" Or strControl = "dPMR" Or strControl = "ALINCO" Or strControl = "P25" Or strControl = "T-DM" Then
@@ -114,7 +115,7 @@ Public Class frmChannelEditor
             If strControl = "CW" Then
                 DirectCast(Grid.Item(6, i), DataGridViewComboBoxCell).DataSource = {"500Hz", "200Hz"}
             End If
-            dgvcbxCtrl.Value = dgvcbxCtrl.Items(speed)
+            dgvcbxCtrl.Value = If(dgvcbxCtrl.DataSource, dgvcbxCtrl.Items)(speed)
             'DGV colonna 7-------------------------------------- DMR Color Code 
             dgvcbxCtrl = Grid("colCCode", i)
             ' The colour code 0 to 15 is used as an index into "00" to "15".
@@ -228,8 +229,8 @@ Public Class frmChannelEditor
     End Function
     '--------------------------------------------------------------------------------------------------
     Private Sub Grid_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.CellValidated
-        ' A mode change swaps the IF list and resets the width: FM-like modes to index 3 (15KHz),
-        ' AM to index 2 (5.5KHz), SSB and CW to index 0.
+        ' A mode change swaps the IF list and resets the width, shown and stored: FM-like modes to
+        ' index 3 (15KHz), AM to index 2 (5.5KHz), SSB and CW to index 0.
         If e.ColumnIndex = 5 Then
             Dim dgvcbxCtrl As DataGridViewComboBoxCell = Grid("colIFBand", e.RowIndex)
             Dim speed As Integer
@@ -237,19 +238,23 @@ Public Class frmChannelEditor
             Dim strControl As String = Grid.Item(e.ColumnIndex, e.RowIndex).Value
             If strControl = "FM" Or strControl = "DMR" Or strControl = "Aut1" Or strControl = "A-Auto" Or strControl = "DSTAR" Or strControl = "YAESU" Or strControl = "T-TC" Or strControl = "D-CR" Or strControl = "dPMR" Or strControl = "ALINCO" Or strControl = "P25" Or strControl = "T-DM" Then
                 DirectCast(Grid.Item(6, e.RowIndex), DataGridViewComboBoxCell).DataSource = {"200KHz", "100KHz", "30KHz", "15KHz", "6KHz"}
-                dgvcbxCtrl.Value = dgvcbxCtrl.Items(3)
+                dgvcbxCtrl.Value = dgvcbxCtrl.DataSource(3)
+                App.Channels(e.RowIndex).IFBandWidth = 3
             End If
             If strControl = "AM" Or strControl = "SAH" Or strControl = "SAL" Then
                 dgvcbxCtrl.DataSource = {"15KHz", "8KHz", "5.5KHz", "3.8KHz"}
-                dgvcbxCtrl.Value = dgvcbxCtrl.Items(2)
+                dgvcbxCtrl.Value = dgvcbxCtrl.DataSource(2)
+                App.Channels(e.RowIndex).IFBandWidth = 2
             End If
             If strControl = "LSB" Or strControl = "USB" Then
                 DirectCast(Grid.Item(6, e.RowIndex), DataGridViewComboBoxCell).DataSource = {"2.6KHz", "1.8KHz"}
-                dgvcbxCtrl.Value = dgvcbxCtrl.Items(0)
+                dgvcbxCtrl.Value = dgvcbxCtrl.DataSource(0)
+                App.Channels(e.RowIndex).IFBandWidth = 0
             End If
             If strControl = "CW" Then
                 DirectCast(Grid.Item(6, e.RowIndex), DataGridViewComboBoxCell).DataSource = {"500Hz", "200Hz"}
-                dgvcbxCtrl.Value = dgvcbxCtrl.Items(0)
+                dgvcbxCtrl.Value = dgvcbxCtrl.DataSource(0)
+                App.Channels(e.RowIndex).IFBandWidth = 0
             End If
         End If
     End Sub
