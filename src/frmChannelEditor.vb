@@ -235,7 +235,9 @@ Public Class frmChannelEditor
             Dim dgvcbxCtrl As DataGridViewComboBoxCell = Grid("colIFBand", e.RowIndex)
             Dim speed As Integer
             speed = Convert.ToInt32(App.Channels(e.RowIndex).IFBandWidth)
-            Dim strControl As String = Grid.Item(e.ColumnIndex, e.RowIndex).Value
+            ' Mono raises CellValidated while it commits the edit, before Value is set; the edited
+            ' value is the new mode there as on .NET.
+            Dim strControl As String = Grid.Item(e.ColumnIndex, e.RowIndex).EditedFormattedValue
             If strControl = "FM" Or strControl = "DMR" Or strControl = "Aut1" Or strControl = "A-Auto" Or strControl = "DSTAR" Or strControl = "YAESU" Or strControl = "T-TC" Or strControl = "D-CR" Or strControl = "dPMR" Or strControl = "ALINCO" Or strControl = "P25" Or strControl = "T-DM" Then
                 DirectCast(Grid.Item(6, e.RowIndex), DataGridViewComboBoxCell).DataSource = {"200KHz", "100KHz", "30KHz", "15KHz", "6KHz"}
                 dgvcbxCtrl.Value = dgvcbxCtrl.DataSource(3)
