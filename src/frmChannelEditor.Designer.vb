@@ -171,7 +171,7 @@ Partial Class frmChannelEditor
         DataGridViewCellStyle9.Alignment = DataGridViewContentAlignment.MiddleCenter
         colIFBand.DefaultCellStyle = DataGridViewCellStyle9
         colIFBand.HeaderText = "IF BAND"
-        colIFBand.Items.AddRange(New Object() {"    lIFFM.Add(""200KHz"")", "100KHz", "30KHz", "15KHz", "6KHz", "15KHz", "8KHz", "5.5KHz", "3.8KHz", "5.5KHz", "1.8KHz", "2.6KHz", "1.8KHz", "500Hz", "200Hz"})
+        colIFBand.Items.AddRange(New Object() {"200KHz", "100KHz", "30KHz", "15KHz", "6KHz", "15KHz", "8KHz", "5.5KHz", "3.8KHz", "5.5KHz", "1.8KHz", "2.6KHz", "1.8KHz", "500Hz", "200Hz"})
         colIFBand.MinimumWidth = 6
         colIFBand.Name = "colIFBand"
         colIFBand.Resizable = DataGridViewTriState.False

@@ -238,6 +238,8 @@ Public Class frmChannelEditor
             ' Mono raises CellValidated while it commits the edit, before Value is set; the edited
             ' value is the new mode there as on .NET.
             Dim strControl As String = Grid.Item(e.ColumnIndex, e.RowIndex).EditedFormattedValue
+            ' Leaving the cell with the stored mode unchanged keeps the width.
+            If strControl = DecodeMode(App.Channels(e.RowIndex).DigitalModeEnable & App.Channels(e.RowIndex).AnalogReceiveMode & App.Channels(e.RowIndex).DigitalDecodeMode & App.Channels(e.RowIndex).IFBandWidth) Then Return
             If strControl = "FM" Or strControl = "DMR" Or strControl = "Aut1" Or strControl = "A-Auto" Or strControl = "DSTAR" Or strControl = "YAESU" Or strControl = "T-TC" Or strControl = "D-CR" Or strControl = "dPMR" Or strControl = "ALINCO" Or strControl = "P25" Or strControl = "T-DM" Then
                 DirectCast(Grid.Item(6, e.RowIndex), DataGridViewComboBoxCell).DataSource = {"200KHz", "100KHz", "30KHz", "15KHz", "6KHz"}
                 dgvcbxCtrl.Value = dgvcbxCtrl.DataSource(3)
@@ -426,8 +428,7 @@ Public Class frmChannelEditor
         Dim openFolder As New FolderBrowserDialog
         Dim strLine As String
         Dim rx As New System.Text.RegularExpressions.Regex("reg")
-        ' On Cancel the list is not cleared, but the parse and grid refresh below still run on its
-        ' current content.
+        ' On Cancel nothing is read and the grid is left as it is.
         If openFolder.ShowDialog = DialogResult.OK Then
             Dim sr As IO.StreamReader = New IO.StreamReader(openFolder.SelectedPath & "\memch.csv", True)
             App.flMemoryChannel.Clear()
@@ -447,6 +448,9 @@ Public Class frmChannelEditor
                     App.flMemoryChannel.Add(strLine)
                 End If
             End While
+            sr.Close()
+        Else
+            Return
         End If
         ' Device is saved here and restored at the end, so the header written back keeps the model
         ' of the open card whatever the parse sets it to. The status text in between shows Device

@@ -58,6 +58,7 @@ Public Class EditorTests
                           Edit(editor, 4, 0, "7.5kHz")
                           Edit(editor, 5, 1, "DMR")
                           ifList = editor.Grid(6, 1).Value
+                          Edit(editor, 5, 3, "CW")
                           Edit(editor, 6, 2, "2.6KHz")
                           Edit(editor, 7, 3, "12")
                           Edit(editor, 8, 3, "2+1")
@@ -69,7 +70,7 @@ Public Class EditorTests
         Dim c() As MemoryChannel = App.Channels
         Assert.Equal({"0145.12500", "THIRTEEN CHR", "007.50", "0118.10000"}, {c(0).FrequencyRx, c(0).MemoryTag, c(0).FrequencyStep, c(1).FrequencyRx})
         Assert.Equal({"1", "0", "006", "3"}, {c(1).DigitalModeEnable, c(1).AnalogReceiveMode, c(1).DigitalDecodeMode, c(1).IFBandWidth})
-        Assert.Equal({"0", "12", "1", "1"}, {c(2).IFBandWidth, c(3).DMRColorCode, c(3).DMRSlotSelection, c(3).WriteProtect})
+        Assert.Equal({"0", "1", "12", "1", "1"}, {c(2).IFBandWidth, c(3).IFBandWidth, c(3).DMRColorCode, c(3).DMRSlotSelection, c(3).WriteProtect})
     End Sub
 
     <Fact>
@@ -109,14 +110,18 @@ Public Class EditorTests
     Sub ImportShowsTheOtherCardAndKeepsTheOpenModel()
         Dim shown As New List(Of String)
         Open(InEditor(Sub(editor)
+                          Edit(editor, 3, 0, "KEPT")
+                          editor.btnImportFromDV.PerformClick()
+                          shown.Add(editor.Grid(3, 0).Value & editor.StatusLabel.Text)
                           editor.btnImportFromDV.PerformClick()
                           shown.Add(editor.StatusLabel.Text)
                           shown.AddRange(Enumerable.Range(0, editor.Grid.RowCount).Select(Function(i) Row(editor, i)))
                           editor.btnWriteFile.PerformClick()
-                      End Sub), PickFolder(IO.Path.GetFileName(other)))
-        Assert.Equal({" Imported AOR AR-DV10 receiver file",
+                      End Sub), Function(f) If(f.Text <> "Browse For Folder", Nothing, Sub() f.CancelButton.PerformClick()), PickFolder(IO.Path.GetFileName(other)))
+        Assert.Equal({"KEPT", " Imported AOR AR-DV10 receiver file",
                       "01|00|0433.50000|PMR|25kHz|A-Auto|200KHz|00|1+2|OFF",
-                      "01|01|0027.20000|CB|10kHz|AM|8KHz|00|1+2|ON"}, shown)
+                      "01|01|0027.20000|CB|10kHz|AM|8KHz|00|1+2|ON",
+                      "01|02|0150.00000|NEW MODE|12.5kHz|err|200KHz|00|1+2|OFF"}, shown)
         Dim written As String() = IO.File.ReadAllLines(card & "/memch.csv")
         Assert.StartsWith("SD-BACKUP,MEMORY CH,AR-DV1,", written(0))
         Assert.EndsWith(",""PMR" & Chr(4) & "        """, written(3))
