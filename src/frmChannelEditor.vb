@@ -8,7 +8,7 @@ Public Class frmChannelEditor
     Dim lDmrSlot As New List(Of String)
     Dim lProtect As New List(Of String)
     '-------------------------------------------------------------------------------
-    Private Sub frmMemoryChannelEditor_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmChannelEditor_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Forces en-US so Double.TryParse and Convert.ToInt32 read dot-decimal numbers the same on
         ' any Windows locale.
         Application.CurrentCulture = New System.Globalization.CultureInfo("EN-US")
