@@ -101,19 +101,19 @@ Public Class frmChannelEditor
             speed = Convert.ToInt32(App.Channels(i).IFBandWidth)
             strControl = Grid.Item(5, i).Value
             If strControl = "FM" Or strControl = "DMR" Or strControl = "Aut1" Or strControl = "A-Auto" Or strControl = "DSTAR" Or strControl = "YAESU" Or strControl = "T-TC" Or strControl = "D-CR" Or strControl = "dPMR" Or strControl = "ALINCO" Or strControl = "P25" Or strControl = "T-DM" Then
-                DirectCast(Grid.Item(6, i), DataGridViewComboBoxCell).DataSource = {"200KHz", "100KHz", "30KHz", "15KHz", "6KHz"}
+                dgvcbxCtrl.DataSource = {"200KHz", "100KHz", "30KHz", "15KHz", "6KHz"}
             End If
             If strControl = "AM" Then
                 dgvcbxCtrl.DataSource = {"15KHz", "8KHz", "5.5KHz", "3.8KHz"}
             End If
             If strControl = "SAH" Or strControl = "SAL" Then
-                DirectCast(Grid.Item(6, i), DataGridViewComboBoxCell).DataSource = {"15KHz", "8KHz", "5.5KHz", "3.8KHz"}
+                dgvcbxCtrl.DataSource = {"15KHz", "8KHz", "5.5KHz", "3.8KHz"}
             End If
             If strControl = "LSB" Or strControl = "USB" Then
-                DirectCast(Grid.Item(6, i), DataGridViewComboBoxCell).DataSource = {"2.6KHz", "1.8KHz"}
+                dgvcbxCtrl.DataSource = {"2.6KHz", "1.8KHz"}
             End If
             If strControl = "CW" Then
-                DirectCast(Grid.Item(6, i), DataGridViewComboBoxCell).DataSource = {"500Hz", "200Hz"}
+                dgvcbxCtrl.DataSource = {"500Hz", "200Hz"}
             End If
             dgvcbxCtrl.Value = If(dgvcbxCtrl.DataSource, dgvcbxCtrl.Items)(speed)
             'DGV colonna 7-------------------------------------- DMR Color Code 
@@ -241,7 +241,7 @@ Public Class frmChannelEditor
             ' Leaving the cell with the stored mode unchanged keeps the width.
             If strControl = DecodeMode(App.Channels(e.RowIndex).DigitalModeEnable & App.Channels(e.RowIndex).AnalogReceiveMode & App.Channels(e.RowIndex).DigitalDecodeMode & App.Channels(e.RowIndex).IFBandWidth) Then Return
             If strControl = "FM" Or strControl = "DMR" Or strControl = "Aut1" Or strControl = "A-Auto" Or strControl = "DSTAR" Or strControl = "YAESU" Or strControl = "T-TC" Or strControl = "D-CR" Or strControl = "dPMR" Or strControl = "ALINCO" Or strControl = "P25" Or strControl = "T-DM" Then
-                DirectCast(Grid.Item(6, e.RowIndex), DataGridViewComboBoxCell).DataSource = {"200KHz", "100KHz", "30KHz", "15KHz", "6KHz"}
+                dgvcbxCtrl.DataSource = {"200KHz", "100KHz", "30KHz", "15KHz", "6KHz"}
                 dgvcbxCtrl.Value = dgvcbxCtrl.DataSource(3)
                 App.Channels(e.RowIndex).IFBandWidth = 3
             End If
@@ -251,12 +251,12 @@ Public Class frmChannelEditor
                 App.Channels(e.RowIndex).IFBandWidth = 2
             End If
             If strControl = "LSB" Or strControl = "USB" Then
-                DirectCast(Grid.Item(6, e.RowIndex), DataGridViewComboBoxCell).DataSource = {"2.6KHz", "1.8KHz"}
+                dgvcbxCtrl.DataSource = {"2.6KHz", "1.8KHz"}
                 dgvcbxCtrl.Value = dgvcbxCtrl.DataSource(0)
                 App.Channels(e.RowIndex).IFBandWidth = 0
             End If
             If strControl = "CW" Then
-                DirectCast(Grid.Item(6, e.RowIndex), DataGridViewComboBoxCell).DataSource = {"500Hz", "200Hz"}
+                dgvcbxCtrl.DataSource = {"500Hz", "200Hz"}
                 dgvcbxCtrl.Value = dgvcbxCtrl.DataSource(0)
                 App.Channels(e.RowIndex).IFBandWidth = 0
             End If
