@@ -2,7 +2,6 @@ Public Class frmChannelEditor
     Dim dStep As New Dictionary(Of String, String)
     Dim lIFFM As New List(Of String)
     Dim lIFAM As New List(Of String)
-    Dim lIFSA As New List(Of String)
     Dim lIFSS As New List(Of String)
     Dim lIFCW As New List(Of String)
     Dim lDmrSlot As New List(Of String)
@@ -130,7 +129,7 @@ Public Class frmChannelEditor
     End Sub
     '--------------------------------------------------------------------------------------------------
     Private Function DecodeMode(dataMode As String) As String
-        Dim strmodeDecode, rMode As String
+        Dim rMode As String
         Dim sdr As String = ""
         ' The sixth character is the first digit of the IF width. It is used only to tell FM from
         ' A-Auto, which share the code "00000". The string needs at least six characters or
@@ -173,17 +172,11 @@ Public Class frmChannelEditor
             Case "10007"
                 sdr = "T-DM"
         End Select
-        If sdr = "" Then
-            strmodeDecode = "err"
-        Else
-            strmodeDecode = sdr
-        End If
-        Return strmodeDecode
+        Return If(sdr = "", "err", sdr)
     End Function
     '--------------------------------------------------------------------------------------------------
     Private Function EncodeMode(strMode As Object) As String
-        Dim strcodeMode, sdr As String
-        sdr = ""
+        Dim sdr As String = ""
         Select Case strMode
             Case "Aut1"
                 sdr = "10128"
@@ -220,12 +213,7 @@ Public Class frmChannelEditor
             Case "T-DM"
                 sdr = "10007"
         End Select
-        If sdr = "" Then
-            strcodeMode = "Err"
-        Else
-            strcodeMode = sdr
-        End If
-        Return strcodeMode
+        Return If(sdr = "", "Err", sdr)
     End Function
     '--------------------------------------------------------------------------------------------------
     Private Sub Grid_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.CellValidated
@@ -233,8 +221,6 @@ Public Class frmChannelEditor
         ' index 3 (15KHz), AM to index 2 (5.5KHz), SSB and CW to index 0.
         If e.ColumnIndex = 5 Then
             Dim dgvcbxCtrl As DataGridViewComboBoxCell = Grid("colIFBand", e.RowIndex)
-            Dim speed As Integer
-            speed = Convert.ToInt32(App.Channels(e.RowIndex).IFBandWidth)
             ' Mono raises CellValidated while it commits the edit, before Value is set; the edited
             ' value is the new mode there as on .NET.
             Dim strControl As String = Grid.Item(e.ColumnIndex, e.RowIndex).EditedFormattedValue
@@ -367,7 +353,6 @@ Public Class frmChannelEditor
             ' Moving a field here moves it to another column.
             sFile = App.Channels(i).RowNameMc1 & "," & App.Channels(i).NumBank & "," & App.Channels(i).NumChannel & "," & App.Channels(i).FrequencyRx & "," & App.Channels(i).FrequencyStep & "," & App.Channels(i).Adjust & "," & App.Channels(i).Offset & "," & App.Channels(i).Dummy1 & "," & App.Channels(i).CwPitch & "," & App.Channels(i).VoiceDescramblerFrequency & "," & App.Channels(i).DCREnqryptionCode & "," & App.Channels(i).VoiceSquelch & "," & App.Channels(i).SelectSquelch & "," & App.Channels(i).AGC & "," & App.Channels(i).Dummy2
             sFileTextOrg.Add(sFile)
-            sFile = ""
             ' The line ends with a comma because the quoted tag is appended as the last field.
             sFile = App.Channels(i).RowNameMc2 & "," & App.Channels(i).AutoNotch & "," & App.Channels(i).NoiseRedirection & "," & App.Channels(i).DMRSlotSelection & "," & App.Channels(i).SquelchType & "," & App.Channels(i).DigitalDataOutput & "," & App.Channels(i).DigitalModeEnable & "," & App.Channels(i).AnalogReceiveMode & "," & App.Channels(i).DigitalDecodeMode & "," & App.Channels(i).IFBandWidth & "," & App.Channels(i).ToneSquelchFrequency & "," & App.Channels(i).VoiceDescrambler & "," & App.Channels(i).DCSCode & "," & App.Channels(i).ChannelRegisteredFlg & "," & App.Channels(i).Dummy3 & "," & App.Channels(i).PassChannel & "," & App.Channels(i).Dummy4 & "," & App.Channels(i).WriteProtect & "," & App.Channels(i).Dummy5 & ","
             'DV1,DV10 all together
@@ -389,10 +374,8 @@ Public Class frmChannelEditor
             'End DV1,DV10
             sFile = sFile & Chr(34) & memTag & Chr(34)
             sFileTextOrg.Add(sFile)
-            sFile = ""
             sFile = App.Channels(i).RowNameMC3 & "," & App.Channels(i).DMRColorCode & "," & App.Channels(i).DMRMuteByColorCode & "," & App.Channels(i).TTCSlotNumber & "," & App.Channels(i).APCOP25NACCode & "," & App.Channels(i).APCOP25MuteByNACCode & "," & App.Channels(i).Dummy7 & "," & App.Channels(i).NXDNRanCode & "," & App.Channels(i).NXDNMuteByRanCode & "," & App.Channels(i).Dummy8
             sFileTextOrg.Add(sFile)
-            sFile = ""
         Next
         sFileTextOrg.Add(App.ChannelsHD.RowEnd)
         ' WriteAllLines replaces the whole file.
@@ -415,7 +398,6 @@ Public Class frmChannelEditor
         dStep.Clear()
         lIFFM.Clear()
         lIFAM.Clear()
-        lIFSA.Clear()
         lIFSS.Clear()
         lIFCW.Clear()
         lDmrSlot.Clear()
