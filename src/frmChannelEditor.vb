@@ -85,36 +85,36 @@ Public Class frmChannelEditor
             ' dStep.Item throws KeyNotFoundException when the file holds a step text that is not a
             ' key.
             Grid.Item(4, i).Value = dStep.Item(App.Channels(i).FrequencyStep) 'setta colonna 4
-            Dim speed As Integer
+            Dim ifIndex As Integer
             ' The mode key joins four fields: one char enable, one char analog mode, three chars
             ' decode mode, then the IF width. Example: "1", "0", "006" and "2" give "100062",
             ' which DecodeMode reads as DMR.
-            Dim swMode As String = App.Channels(i).DigitalModeEnable & App.Channels(i).AnalogReceiveMode & App.Channels(i).DigitalDecodeMode & App.Channels(i).IFBandWidth
-            Dim dgvcbxCtrlIFMODE As DataGridViewComboBoxCell = Grid.Item(5, i)
-            dgvcbxCtrlIFMODE.Value = DecodeMode(swMode)
-            Dim strControl As String
+            Dim modeKey As String = App.Channels(i).DigitalModeEnable & App.Channels(i).AnalogReceiveMode & App.Channels(i).DigitalDecodeMode & App.Channels(i).IFBandWidth
+            Dim dgvcbxCtrlMode As DataGridViewComboBoxCell = Grid.Item(5, i)
+            dgvcbxCtrlMode.Value = DecodeMode(modeKey)
+            Dim strMode As String
             Dim dgvcbxCtrl As DataGridViewComboBoxCell = Grid("colIFBand", i)
             ' IFBandWidth is a position in the mode's list of widths, read from the DataSource the
             ' cell was given (Mono keeps the column's items in Items). It throws if it is past the
             ' end of the list.
-            speed = Convert.ToInt32(App.Channels(i).IFBandWidth)
-            strControl = Grid.Item(5, i).Value
-            If strControl = "FM" Or strControl = "DMR" Or strControl = "Aut1" Or strControl = "A-Auto" Or strControl = "DSTAR" Or strControl = "YAESU" Or strControl = "T-TC" Or strControl = "D-CR" Or strControl = "dPMR" Or strControl = "ALINCO" Or strControl = "P25" Or strControl = "T-DM" Then
+            ifIndex = Convert.ToInt32(App.Channels(i).IFBandWidth)
+            strMode = Grid.Item(5, i).Value
+            If strMode = "FM" Or strMode = "DMR" Or strMode = "Aut1" Or strMode = "A-Auto" Or strMode = "DSTAR" Or strMode = "YAESU" Or strMode = "T-TC" Or strMode = "D-CR" Or strMode = "dPMR" Or strMode = "ALINCO" Or strMode = "P25" Or strMode = "T-DM" Then
                 dgvcbxCtrl.DataSource = {"200KHz", "100KHz", "30KHz", "15KHz", "6KHz"}
             End If
-            If strControl = "AM" Then
+            If strMode = "AM" Then
                 dgvcbxCtrl.DataSource = {"15KHz", "8KHz", "5.5KHz", "3.8KHz"}
             End If
-            If strControl = "SAH" Or strControl = "SAL" Then
+            If strMode = "SAH" Or strMode = "SAL" Then
                 dgvcbxCtrl.DataSource = {"15KHz", "8KHz", "5.5KHz", "3.8KHz"}
             End If
-            If strControl = "LSB" Or strControl = "USB" Then
+            If strMode = "LSB" Or strMode = "USB" Then
                 dgvcbxCtrl.DataSource = {"2.6KHz", "1.8KHz"}
             End If
-            If strControl = "CW" Then
+            If strMode = "CW" Then
                 dgvcbxCtrl.DataSource = {"500Hz", "200Hz"}
             End If
-            dgvcbxCtrl.Value = If(dgvcbxCtrl.DataSource, dgvcbxCtrl.Items)(speed)
+            dgvcbxCtrl.Value = If(dgvcbxCtrl.DataSource, dgvcbxCtrl.Items)(ifIndex)
             'DGV colonna 7-------------------------------------- DMR Color Code 
             dgvcbxCtrl = Grid("colCCode", i)
             ' The colour code 0 to 15 is used as an index into "00" to "15".
@@ -223,25 +223,25 @@ Public Class frmChannelEditor
             Dim dgvcbxCtrl As DataGridViewComboBoxCell = Grid("colIFBand", e.RowIndex)
             ' Mono raises CellValidated while it commits the edit, before Value is set; the edited
             ' value is the new mode there as on .NET.
-            Dim strControl As String = Grid.Item(e.ColumnIndex, e.RowIndex).EditedFormattedValue
+            Dim strMode As String = Grid.Item(e.ColumnIndex, e.RowIndex).EditedFormattedValue
             ' Leaving the cell with the stored mode unchanged keeps the width.
-            If strControl = DecodeMode(App.Channels(e.RowIndex).DigitalModeEnable & App.Channels(e.RowIndex).AnalogReceiveMode & App.Channels(e.RowIndex).DigitalDecodeMode & App.Channels(e.RowIndex).IFBandWidth) Then Return
-            If strControl = "FM" Or strControl = "DMR" Or strControl = "Aut1" Or strControl = "A-Auto" Or strControl = "DSTAR" Or strControl = "YAESU" Or strControl = "T-TC" Or strControl = "D-CR" Or strControl = "dPMR" Or strControl = "ALINCO" Or strControl = "P25" Or strControl = "T-DM" Then
+            If strMode = DecodeMode(App.Channels(e.RowIndex).DigitalModeEnable & App.Channels(e.RowIndex).AnalogReceiveMode & App.Channels(e.RowIndex).DigitalDecodeMode & App.Channels(e.RowIndex).IFBandWidth) Then Return
+            If strMode = "FM" Or strMode = "DMR" Or strMode = "Aut1" Or strMode = "A-Auto" Or strMode = "DSTAR" Or strMode = "YAESU" Or strMode = "T-TC" Or strMode = "D-CR" Or strMode = "dPMR" Or strMode = "ALINCO" Or strMode = "P25" Or strMode = "T-DM" Then
                 dgvcbxCtrl.DataSource = {"200KHz", "100KHz", "30KHz", "15KHz", "6KHz"}
                 dgvcbxCtrl.Value = dgvcbxCtrl.DataSource(3)
                 App.Channels(e.RowIndex).IFBandWidth = 3
             End If
-            If strControl = "AM" Or strControl = "SAH" Or strControl = "SAL" Then
+            If strMode = "AM" Or strMode = "SAH" Or strMode = "SAL" Then
                 dgvcbxCtrl.DataSource = {"15KHz", "8KHz", "5.5KHz", "3.8KHz"}
                 dgvcbxCtrl.Value = dgvcbxCtrl.DataSource(2)
                 App.Channels(e.RowIndex).IFBandWidth = 2
             End If
-            If strControl = "LSB" Or strControl = "USB" Then
+            If strMode = "LSB" Or strMode = "USB" Then
                 dgvcbxCtrl.DataSource = {"2.6KHz", "1.8KHz"}
                 dgvcbxCtrl.Value = dgvcbxCtrl.DataSource(0)
                 App.Channels(e.RowIndex).IFBandWidth = 0
             End If
-            If strControl = "CW" Then
+            If strMode = "CW" Then
                 dgvcbxCtrl.DataSource = {"500Hz", "200Hz"}
                 dgvcbxCtrl.Value = dgvcbxCtrl.DataSource(0)
                 App.Channels(e.RowIndex).IFBandWidth = 0
@@ -302,22 +302,22 @@ Public Class frmChannelEditor
                 App.Channels(e.RowIndex).DigitalDecodeMode = str.Substring(2, 3)
             End If
             If e.ColumnIndex = 6 Then
-                Dim strMode As String = Grid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value()
-                Dim filter As String = Grid.Rows(e.RowIndex).Cells(5).Value()
+                Dim strIFBand As String = Grid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value()
+                Dim strMode As String = Grid.Rows(e.RowIndex).Cells(5).Value()
                 Dim i As Integer
                 ' IndexOf gives -1 if the text is not in the list. A mode in none of the groups
                 ' leaves i at 0.
-                If filter = "FM" Or filter = "DMR" Or filter = "Aut1" Or filter = "A-Auto" Or filter = "DSTAR" Or filter = "YAESU" Or filter = "T-TC" Or filter = "D-CR" Or filter = "dPMR" Or filter = "ALINCO" Or filter = "P25" Or filter = "T-DM" Then
-                    i = lIFFM.IndexOf(strMode)
+                If strMode = "FM" Or strMode = "DMR" Or strMode = "Aut1" Or strMode = "A-Auto" Or strMode = "DSTAR" Or strMode = "YAESU" Or strMode = "T-TC" Or strMode = "D-CR" Or strMode = "dPMR" Or strMode = "ALINCO" Or strMode = "P25" Or strMode = "T-DM" Then
+                    i = lIFFM.IndexOf(strIFBand)
                 End If
-                If filter = "AM" Or filter = "SAH" Or filter = "SAL" Then
-                    i = lIFAM.IndexOf(strMode)
+                If strMode = "AM" Or strMode = "SAH" Or strMode = "SAL" Then
+                    i = lIFAM.IndexOf(strIFBand)
                 End If
-                If filter = "LSB" Or filter = "USB" Then
-                    i = lIFSS.IndexOf(strMode)
+                If strMode = "LSB" Or strMode = "USB" Then
+                    i = lIFSS.IndexOf(strIFBand)
                 End If
-                If filter = "CW" Then
-                    i = lIFCW.IndexOf(strMode)
+                If strMode = "CW" Then
+                    i = lIFCW.IndexOf(strIFBand)
                 End If
                 App.Channels(e.RowIndex).IFBandWidth = i
             End If
