@@ -129,91 +129,91 @@ Public Class frmChannelEditor
     End Sub
     '--------------------------------------------------------------------------------------------------
     Private Function DecodeMode(dataMode As String) As String
-        Dim rMode As String
-        Dim sdr As String = ""
+        Dim modeCode As String
+        Dim modeName As String = ""
         ' The sixth character is the first digit of the IF width. It is used only to tell FM from
         ' A-Auto, which share the code "00000". The string needs at least six characters or
         ' Substring throws.
-        Dim swMode4 As String = dataMode.Substring(5, 1)
-        rMode = dataMode.Substring(0, 5)
-        Select Case rMode
+        Dim ifDigit As String = dataMode.Substring(5, 1)
+        modeCode = dataMode.Substring(0, 5)
+        Select Case modeCode
             Case "00000"
-                If swMode4 = "3" Then
-                    sdr = "FM"
+                If ifDigit = "3" Then
+                    modeName = "FM"
                 Else
-                    sdr = "A-Auto"
+                    modeName = "A-Auto"
                 End If
             Case "10128"
-                sdr = "Aut1"
+                modeName = "Aut1"
             Case "10008"
-                sdr = "T-TC"
+                modeName = "T-TC"
             Case "01000"
-                sdr = "AM"
+                modeName = "AM"
             Case "04000"
-                sdr = "USB"
+                modeName = "USB"
             Case "05000" 'cambiato il marzo 2023
-                sdr = "LSB"
+                modeName = "LSB"
             Case "06000"
-                sdr = "CW"
+                modeName = "CW"
             Case "10000"
-                sdr = "DSTAR"
+                modeName = "DSTAR"
             Case "10001"
-                sdr = "YAESU"
+                modeName = "YAESU"
             Case "10006"
-                sdr = "DMR"
+                modeName = "DMR"
             Case "10003"
-                sdr = "D-CR"
+                modeName = "D-CR"
             Case "10005"
-                sdr = "dPMR"
+                modeName = "dPMR"
             Case "10002"
-                sdr = "ALINCO"
+                modeName = "ALINCO"
             Case "10004"
-                sdr = "P25"
+                modeName = "P25"
             Case "10007"
-                sdr = "T-DM"
+                modeName = "T-DM"
         End Select
-        Return If(sdr = "", "err", sdr)
+        Return If(modeName = "", "err", modeName)
     End Function
     '--------------------------------------------------------------------------------------------------
     Private Function EncodeMode(strMode As Object) As String
-        Dim sdr As String = ""
+        Dim modeCode As String = ""
         Select Case strMode
             Case "Aut1"
-                sdr = "10128"
+                modeCode = "10128"
             Case "T-TC"
-                sdr = "10008"
+                modeCode = "10008"
             ' FM and A-Auto encode to the same five digits. On reload they are told apart only by
             ' the IF width, where 3 reads as FM.
             Case "FM"
-                sdr = "00000"
+                modeCode = "00000"
             Case "A-Auto"
-                sdr = "00000"
+                modeCode = "00000"
             Case "AM"
-                sdr = "01000"
+                modeCode = "01000"
             Case "USB"
-                sdr = "04000"
+                modeCode = "04000"
             Case "LSB"
-                sdr = "05000"
+                modeCode = "05000"
             Case "CW"
-                sdr = "06000"
+                modeCode = "06000"
             Case "DSTAR"
-                sdr = "10000"
+                modeCode = "10000"
             Case "YAESU"
-                sdr = "10001"
+                modeCode = "10001"
             Case "DMR"
-                sdr = "10006"
+                modeCode = "10006"
             Case "D-CR"
-                sdr = "10003"
+                modeCode = "10003"
             Case "dPMR"
-                sdr = "10005"
+                modeCode = "10005"
             Case "ALINCO"
-                sdr = "10002"
+                modeCode = "10002"
             Case "P25"
-                sdr = "10004"
+                modeCode = "10004"
             Case "T-DM"
-                sdr = "10007"
+                modeCode = "10007"
         End Select
-        Return If(sdr = "", "Err", sdr)
+        Return If(modeCode = "", "Err", modeCode)
     End Function
     '--------------------------------------------------------------------------------------------------
     Private Sub Grid_CellValidated(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.CellValidated
