@@ -406,7 +406,7 @@ Public Class frmChannelEditor
     End Sub
     '--------------------------------------------------------------------------------------------------
     Private Sub btnImportFromDV_Click(sender As Object, e As EventArgs) Handles btnImportFromDV.Click
-        Dim fileReader As String
+        Dim openDevice As String
         Dim openFolder As New FolderBrowserDialog
         Dim strLine As String
         Dim rx As New System.Text.RegularExpressions.Regex("reg")
@@ -437,11 +437,11 @@ Public Class frmChannelEditor
         ' Device is saved here and restored at the end, so the header written back keeps the model
         ' of the open card whatever the parse sets it to. The status text in between shows Device
         ' as it stands after the parse.
-        fileReader = App.ChannelsHD.Device
+        openDevice = App.ChannelsHD.Device
         App.frmMain.MemoryChannelsParse()
         Grid.Rows.Clear()
         GridChannelPopulate()
         StatusLabel.Text = " Imported AOR " & App.ChannelsHD.Device & " receiver file"
-        App.ChannelsHD.Device = fileReader
+        App.ChannelsHD.Device = openDevice
     End Sub
 End Class
