@@ -90,8 +90,7 @@ Public Class frmChannelEditor
             ' decode mode, then the IF width. Example: "1", "0", "006" and "2" give "100062",
             ' which DecodeMode reads as DMR.
             Dim modeKey As String = App.Channels(i).DigitalModeEnable & App.Channels(i).AnalogReceiveMode & App.Channels(i).DigitalDecodeMode & App.Channels(i).IFBandWidth
-            Dim dgvcbxCtrlMode As DataGridViewComboBoxCell = Grid.Item(5, i)
-            dgvcbxCtrlMode.Value = DecodeMode(modeKey)
+            Grid.Item(5, i).Value = DecodeMode(modeKey)
             Dim strMode As String
             Dim dgvcbxCtrl As DataGridViewComboBoxCell = Grid("colIFBand", i)
             ' IFBandWidth is a position in the mode's list of widths, read from the DataSource the
