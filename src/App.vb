@@ -5,7 +5,7 @@ Module App
     End Structure
     ' One channel: its MC1, MC2 and MC3 lines, fields kept as text in the file's order.
     Public Structure MemoryChannel
-        Dim RowNameMc1, NumBank, NumChannel, FrequencyRx, FrequencyStep, Adjust, Offset, Dummy1, CwPitch, VoiceDescramblerFrequency, DCREnqryptionCode, VoiceSquelch, SelectSquelch, AGC, Dummy2 As String
+        Dim RowNameMc1, NumBank, NumChannel, FrequencyRx, FrequencyStep, Adjust, Offset, Dummy1, CwPitch, VoiceDescramblerFrequency, DCREncryptionCode, VoiceSquelch, SelectSquelch, AGC, Dummy2 As String
         Dim RowNameMc2, AutoNotch, NoiseRedirection, DMRSlotSelection, SquelchType, DigitalDataOutput, DigitalModeEnable, AnalogReceiveMode, DigitalDecodeMode, IFBandWidth, ToneSquelchFrequency, VoiceDescrambler, DCSCode, ChannelRegisteredFlg, Dummy3, PassChannel, Dummy4, WriteProtect, Dummy5, MemoryTag As String
         Dim RowNameMC3, DMRColorCode, DMRMuteByColorCode, TTCSlotNumber, APCOP25NACCode, APCOP25MuteByNACCode, Dummy7, NXDNRanCode, NXDNMuteByRanCode, Dummy8 As String
     End Structure

@@ -46,7 +46,7 @@ Public Class frmMain
                     With App.Channels(i)
                         .RowNameMc1 = f(0) : .NumBank = f(1) : .NumChannel = f(2) : .FrequencyRx = f(3) : .FrequencyStep = f(4)
                         .Adjust = f(5) : .Offset = f(6) : .Dummy1 = f(7) : .CwPitch = f(8) : .VoiceDescramblerFrequency = f(9)
-                        .DCREnqryptionCode = f(10) : .VoiceSquelch = f(11) : .SelectSquelch = f(12) : .AGC = f(13) : .Dummy2 = f(14)
+                        .DCREncryptionCode = f(10) : .VoiceSquelch = f(11) : .SelectSquelch = f(12) : .AGC = f(13) : .Dummy2 = f(14)
                     End With
                 Case "MC2"
                     With App.Channels(i)
